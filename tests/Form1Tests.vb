@@ -7,6 +7,10 @@ Public Class Form1Tests
         Shown.Show()
     End Function
 
+    Private Shared Function Entries(ByVal entry As String, Optional ByVal count As Integer = 327) As String()
+        Return Enumerable.Range(1, count).Select(Function(i) String.Format(entry, i)).ToArray()
+    End Function
+
     <Fact>
     Sub Start_ShowsTheReferenceTextAndPlusAsSeparator()
         Using f = Shown()
@@ -14,6 +18,65 @@ Public Class Form1Tests
             Assert.Equal(326, f.RichTextBox2.Text.Count(Function(c) c = "+"c))
             Assert.Equal("+", f.ComboBox1.SelectedItem)
             Assert.Equal("English", f.TextBox1.Text)
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData("{0}")>
+    Sub Generate_WritesTheFileNamedInTheBox(ByVal entry As String)
+        Dim expected = Entries(entry), text = String.Join("+", expected), name = "Generated" & text.Length
+        Using f = Shown()
+            f.TextBox1.Text = name
+            f.RichTextBox1.Text = text
+            Assert.Equal({"Done"}, Answering(Sub() f.Button1.PerformClick()))
+            Assert.Equal(327, f.ProgressBar1.Value)
+            Assert.Equal(text, f.RichTextBox1.Text)
+        End Using
+        Dim b = IO.File.ReadAllBytes(name & ".j2s"), table = 10 + text.Length
+        Assert.Equal(table + 328 * 4 + 3477, b.Length)
+        Assert.Equal({72, 1, 0, 0}, b.Take(4).Select(Function(x) CInt(x)))
+        Assert.Equal({0, 0, 0}, b.Skip(6).Take(3).Select(Function(x) CInt(x)))
+        For i = 0 To 327
+            Dim at = 8 + BitConverter.ToInt32(b, table + 4 * i)
+            Assert.Equal(If(i = 0, "", expected(i - 1)), System.Text.Encoding.ASCII.GetString(b, at, Array.IndexOf(b, CByte(0), at) - at))
+        Next
+    End Sub
+
+    <Theory>
+    <InlineData(2, "There is: 1 Seperators. You have to use 326")>
+    <InlineData(340, "There is: More than 330 Seperators. You have to use 326")>
+    Sub Generate_WithAnotherCount_SaysSoAndWritesNothing(ByVal count As Integer, ByVal message As String)
+        Dim text = String.Join("+", Entries("{0}", count))
+        IO.File.Delete("Miscounted" & count & ".j2s")
+        Using f = Shown()
+            f.TextBox1.Text = "Miscounted" & count
+            f.RichTextBox1.Text = text
+            Assert.Equal({message}, Answering(Sub() f.Button1.PerformClick()))
+            Assert.Equal(text, f.RichTextBox1.Text)
+        End Using
+        Assert.False(IO.File.Exists("Miscounted" & count & ".j2s"))
+    End Sub
+
+    <Fact>
+    Sub Separator_ConvertsBothBoxes()
+        Using f = Shown()
+            Dim reference = f.RichTextBox2.Text, text = String.Join("+", Entries("{0}"))
+            f.RichTextBox1.Text = text
+            Assert.Equal({"All the old Seperator's been converted!"}, Answering(Sub() f.ComboBox1.SelectedItem = "="))
+            Assert.Equal(text.Replace("+", "="), f.RichTextBox1.Text)
+            Assert.Equal(reference.Replace("+", "="), f.RichTextBox2.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Sub Separator_AlreadyInTheText_IsRefused()
+        Using f = Shown()
+            Dim reference = f.RichTextBox2.Text
+            f.RichTextBox1.Text = "one+two-three"
+            Assert.Equal({"The chosen seperator is already in the text (Remove them!)"}, Answering(Sub() f.ComboBox1.SelectedItem = "-"))
+            Assert.Equal("+", f.ComboBox1.SelectedItem)
+            Assert.Equal("one+two-three", f.RichTextBox1.Text)
+            Assert.Equal(reference, f.RichTextBox2.Text)
         End Using
     End Sub
 End Class
