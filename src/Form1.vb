@@ -106,8 +106,8 @@ Public Class Form1
         TextAreaMainSep = LToWrite & TextAreaMain
 
         HexSep = Hex(TextAreaMainSep.length)
-        ' With a three-digit hex length such as "1A3", this keeps only the leading digit, "1".
-        HexSep = HexSep.remove(1, 2)
+        ' The digits before the last two, such as "1" of "1A3" or "12" of "12A3", are the high byte.
+        HexSep = HexSep.remove(HexSep.length - 2)
         HexSep = Char.ConvertFromUtf32(a & HexSep)
 
         Try
@@ -123,11 +123,11 @@ Public Class Form1
             My.Computer.FileSystem.WriteAllBytes(File, Bite, True)
             My.Computer.FileSystem.DeleteFile(TempDir)
             Dim TempArray As Object = My.Computer.FileSystem.ReadAllBytes(File)
-            ' For a four-digit hex length such as "12A3", removing the first two digits keeps
-            ' "A3", the low byte.
+            ' The last two hex digits of the length, such as "A3" of "1A3" or "12A3", are the low
+            ' byte.
             Array.Resize(TempArray, TempArray.Length - 3477)
             TempArray = Hex(TempArray.Length)
-            TempArray = TempArray.Remove(0, 2)
+            TempArray = TempArray.Remove(0, TempArray.Length - 2)
             TempArray = Char.ConvertFromUtf32(a & TempArray)
             ' replace the 3 orange bites with new ones
             Temp = HexSep

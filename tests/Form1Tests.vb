@@ -21,8 +21,11 @@ Public Class Form1Tests
         End Using
     End Sub
 
+    ' A short text makes the length before _Byte three hex digits, a long one the length of the
+    ' header and text four: the header's bytes 4 and 5 must hold for both.
     <Theory>
     <InlineData("{0}")>
+    <InlineData("Entry {0} here")>
     Sub Generate_WritesTheFileNamedInTheBox(ByVal entry As String)
         Dim expected = Entries(entry), text = String.Join("+", expected), name = "Generated" & text.Length
         Using f = Shown()
@@ -34,8 +37,7 @@ Public Class Form1Tests
         End Using
         Dim b = IO.File.ReadAllBytes(name & ".j2s"), table = 10 + text.Length
         Assert.Equal(table + 328 * 4 + 3477, b.Length)
-        Assert.Equal({72, 1, 0, 0}, b.Take(4).Select(Function(x) CInt(x)))
-        Assert.Equal({0, 0, 0}, b.Skip(6).Take(3).Select(Function(x) CInt(x)))
+        Assert.Equal({72, 1, 0, 0, (table + 328 * 4) And &HFF, (9 + text.Length) >> 8, 0, 0, 0}, b.Take(9).Select(Function(x) CInt(x)))
         For i = 0 To 327
             Dim at = 8 + BitConverter.ToInt32(b, table + 4 * i)
             Assert.Equal(If(i = 0, "", expected(i - 1)), System.Text.Encoding.ASCII.GetString(b, at, Array.IndexOf(b, CByte(0), at) - at))
