@@ -81,4 +81,50 @@ Public Class Form1Tests
             Assert.Equal(reference, f.RichTextBox2.Text)
         End Using
     End Sub
+
+    <Fact>
+    Sub Save_WritesTheEditorText()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".LTF")
+        Using f = Shown()
+            f.RichTextBox1.Text = "one+two"
+            f.SFD.FileName = path
+            Answering(Sub() f.Button4.PerformClick(), "Save")
+        End Using
+        Assert.Equal("one+two", IO.File.ReadAllText(path))
+    End Sub
+
+    <Fact>
+    Sub Open_LoadsIntoAnEmptyEditorOrAfterYes()
+        Dim path = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(path, "one+two")
+        Using f = Shown()
+            f.OFD.FileName = path
+            Assert.Empty(Answering(Sub() f.Button5.PerformClick(), "Open"))
+            Assert.Equal("one+two", f.RichTextBox1.Text)
+            f.RichTextBox1.Text = "mine"
+            Assert.Equal({"Do you want to clear the current textbox?"}, Answering(Sub() f.Button5.PerformClick(), "Open", "No"))
+            Assert.Equal("mine", f.RichTextBox1.Text)
+            Answering(Sub() f.Button5.PerformClick(), "Open", "Yes")
+            Assert.Equal("one+two", f.RichTextBox1.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Sub ResetZoomFactor_SetsBothBoxesBackToOne()
+        Using f = Shown()
+            f.RichTextBox1.ZoomFactor = 3
+            f.RichTextBox2.ZoomFactor = 2
+            f.Button3.PerformClick()
+            Assert.Equal(1.0F, f.RichTextBox1.ZoomFactor)
+            Assert.Equal(1.0F, f.RichTextBox2.ZoomFactor)
+        End Using
+    End Sub
+
+    <Fact>
+    Sub Help_FindsItsReadmeBesideTheProgramAndRaisesNothing()
+        Assert.True(IO.File.Exists(IO.Path.Combine(IO.Path.GetDirectoryName(New Uri(GetType(WELNEREN.Form1).Assembly.CodeBase).LocalPath), "Readme!.txt")))
+        Using f = Shown()
+            f.Button2.PerformClick()
+        End Using
+    End Sub
 End Class
