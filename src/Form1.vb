@@ -35,6 +35,9 @@ Public Class Form1
         Dim d = Empty & Empty & Empty & Empty & Empty & P & Empty
         ' Taken before the loop, since the loop puts "$" in place of every separator.
         Dim TextAreaMain = RichTextBox1.Text
+        ' Work files in the temporary folder, which any user may write.
+        Dim ATxt = IO.Path.Combine(IO.Path.GetTempPath, "a.txt")
+        Dim BTxt = IO.Path.Combine(IO.Path.GetTempPath, "b.txt")
         Dim HeaderCharHex
         Dim FileStartCharHex
         Dim SeperatorsHex
@@ -47,7 +50,7 @@ Public Class Form1
         Dim Temp4
         ' 326 steps in the loop plus one when the file is done.
         ProgressBar1.Maximum = 327
-        My.Computer.FileSystem.WriteAllText("C:\a.txt", d, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(ATxt, d, False, System.Text.Encoding.ASCII)
         For I = 1 To 326
             ' Each found separator is turned into "$" below so the next Find reaches the following
             ' one; the text is put back after the file is written.
@@ -69,33 +72,33 @@ Public Class Form1
             ' Each write-then-trim pair adds one byte: the character goes out as two UTF-16 bytes
             ' and the trim drops its zero high byte. Per entry the table gets 0, 0, the low byte,
             ' then the high byte of the offset.
-            My.Computer.FileSystem.WriteAllText("C:\a.txt", Empty, True, System.Text.Encoding.Unicode)
-            Backup = My.Computer.FileSystem.ReadAllBytes("C:\a.txt")
+            My.Computer.FileSystem.WriteAllText(ATxt, Empty, True, System.Text.Encoding.Unicode)
+            Backup = My.Computer.FileSystem.ReadAllBytes(ATxt)
             Array.Resize(Backup, Backup.length - 1)
-            My.Computer.FileSystem.WriteAllBytes("C:\a.txt", Backup, False)
-            My.Computer.FileSystem.WriteAllText("C:\a.txt", Empty, True, System.Text.Encoding.Unicode)
-            Backup = My.Computer.FileSystem.ReadAllBytes("C:\a.txt")
+            My.Computer.FileSystem.WriteAllBytes(ATxt, Backup, False)
+            My.Computer.FileSystem.WriteAllText(ATxt, Empty, True, System.Text.Encoding.Unicode)
+            Backup = My.Computer.FileSystem.ReadAllBytes(ATxt)
             Array.Resize(Backup, Backup.length - 1)
-            My.Computer.FileSystem.WriteAllBytes("C:\a.txt", Backup, False)
-            My.Computer.FileSystem.WriteAllText("C:\a.txt", SeperatorsHex, True, System.Text.Encoding.Unicode)
-            Backup = My.Computer.FileSystem.ReadAllBytes("C:\a.txt")
+            My.Computer.FileSystem.WriteAllBytes(ATxt, Backup, False)
+            My.Computer.FileSystem.WriteAllText(ATxt, SeperatorsHex, True, System.Text.Encoding.Unicode)
+            Backup = My.Computer.FileSystem.ReadAllBytes(ATxt)
             Array.Resize(Backup, Backup.length - 1)
-            My.Computer.FileSystem.WriteAllBytes("C:\a.txt", Backup, False)
-            My.Computer.FileSystem.WriteAllText("C:\a.txt", Temp4, True, System.Text.Encoding.Unicode)
-            Backup = My.Computer.FileSystem.ReadAllBytes("C:\a.txt")
+            My.Computer.FileSystem.WriteAllBytes(ATxt, Backup, False)
+            My.Computer.FileSystem.WriteAllText(ATxt, Temp4, True, System.Text.Encoding.Unicode)
+            Backup = My.Computer.FileSystem.ReadAllBytes(ATxt)
             Array.Resize(Backup, Backup.length - 1)
-            My.Computer.FileSystem.WriteAllBytes("C:\a.txt", Backup, False)
+            My.Computer.FileSystem.WriteAllBytes(ATxt, Backup, False)
             RichTextBox1.SelectedText = "$"
             ProgressBar1.PerformStep()
         Next
-        My.Computer.FileSystem.WriteAllText("C:\a.txt", Empty, True, System.Text.Encoding.Unicode)
-        Backup = My.Computer.FileSystem.ReadAllBytes("C:\a.txt")
+        My.Computer.FileSystem.WriteAllText(ATxt, Empty, True, System.Text.Encoding.Unicode)
+        Backup = My.Computer.FileSystem.ReadAllBytes(ATxt)
         Array.Resize(Backup, Backup.length - 1)
-        My.Computer.FileSystem.WriteAllBytes("C:\a.txt", Backup, False)
-        My.Computer.FileSystem.WriteAllText("C:\a.txt", Empty, True, System.Text.Encoding.Unicode)
-        Backup = My.Computer.FileSystem.ReadAllBytes("C:\a.txt")
+        My.Computer.FileSystem.WriteAllBytes(ATxt, Backup, False)
+        My.Computer.FileSystem.WriteAllText(ATxt, Empty, True, System.Text.Encoding.Unicode)
+        Backup = My.Computer.FileSystem.ReadAllBytes(ATxt)
         Array.Resize(Backup, Backup.length - 1)
-        My.Computer.FileSystem.WriteAllBytes("C:\a.txt", Backup, False)
+        My.Computer.FileSystem.WriteAllBytes(ATxt, Backup, False)
 
         HeaderCharHex = P
         FileStartCharHex = P
@@ -114,7 +117,7 @@ Public Class Form1
             ' ASCII writes one byte per character, so the character offsets in the table line up
             ' with byte positions in the file.
             My.Computer.FileSystem.WriteAllText(File, TextAreaMainSep, False, System.Text.Encoding.ASCII)
-            Dim Dword = My.Computer.FileSystem.ReadAllBytes("C:\a.txt")
+            Dim Dword = My.Computer.FileSystem.ReadAllBytes(ATxt)
             My.Computer.FileSystem.WriteAllBytes(File, Dword, True)
             Dim BiteArrayMain = My.Resources._Byte
             Dim TempDir = My.Computer.FileSystem.CurrentDirectory & "\_Byte"
@@ -139,17 +142,17 @@ Public Class Form1
             Dim Bitea = My.Computer.FileSystem.ReadAllBytes(File)
             Array.Reverse(Bitea)
             Array.Resize(Bitea, Bitea.Length - 6)
-            My.Computer.FileSystem.WriteAllBytes("C:\b.txt", Bitea, False)
-            My.Computer.FileSystem.WriteAllText("C:\b.txt", Temp, True, System.Text.Encoding.Unicode)
-            Dim TmpTmp = My.Computer.FileSystem.ReadAllBytes("C:\b.txt")
+            My.Computer.FileSystem.WriteAllBytes(BTxt, Bitea, False)
+            My.Computer.FileSystem.WriteAllText(BTxt, Temp, True, System.Text.Encoding.Unicode)
+            Dim TmpTmp = My.Computer.FileSystem.ReadAllBytes(BTxt)
             Array.Resize(TmpTmp, TmpTmp.Length - 1)
-            My.Computer.FileSystem.WriteAllBytes("C:\b.txt", TmpTmp, False)
-            My.Computer.FileSystem.WriteAllText("C:\b.txt", Temp2, True, System.Text.Encoding.Unicode)
-            TmpTmp = My.Computer.FileSystem.ReadAllBytes("C:\b.txt")
+            My.Computer.FileSystem.WriteAllBytes(BTxt, TmpTmp, False)
+            My.Computer.FileSystem.WriteAllText(BTxt, Temp2, True, System.Text.Encoding.Unicode)
+            TmpTmp = My.Computer.FileSystem.ReadAllBytes(BTxt)
             Array.Resize(TmpTmp, TmpTmp.Length - 1)
-            My.Computer.FileSystem.WriteAllBytes("C:\b.txt", TmpTmp, False)
-            My.Computer.FileSystem.WriteAllText("C:\b.txt", Temp3, True)
-            Bitea = My.Computer.FileSystem.ReadAllBytes("C:\b.txt")
+            My.Computer.FileSystem.WriteAllBytes(BTxt, TmpTmp, False)
+            My.Computer.FileSystem.WriteAllText(BTxt, Temp3, True)
+            Bitea = My.Computer.FileSystem.ReadAllBytes(BTxt)
             Array.Reverse(Bitea)
             My.Computer.FileSystem.WriteAllBytes(File, Bitea, False)
             For I = 1 To 326
