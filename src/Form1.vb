@@ -5,13 +5,14 @@ Public Class Form1
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim RTB1ComboBoxes = 0
         Dim RTB1CB = 0
+        Dim TextAreaOriginal = RichTextBox1.Text
         ' Counting stops at 330, so reaching it means there may be more, hence the "More than"
         ' wording.
         For I = 1 To 330
             RichTextBox1.Find(Seperator)
             If RichTextBox1.SelectedText.Length > 0 Then
                 RTB1CB += 1
-                ' Swapping each hit for "$" moves the next Find forward; the Replace below puts
+                ' Swapping each hit for "$" moves the next Find forward; the copy taken above puts
                 ' the separators back.
                 RichTextBox1.SelectedText = "$"
             End If
@@ -19,7 +20,7 @@ Public Class Form1
         If Not RTB1CB = 326 Then RTB1ComboBoxes = 1
         Dim MoR = ""
         If RTB1CB = 330 Then MoR = "More than "
-        RichTextBox1.Text = RichTextBox1.Text.Replace("$", Seperator)
+        RichTextBox1.Text = TextAreaOriginal
         If RTB1ComboBoxes = 1 Then
             MsgBox("There is: " & MoR & RTB1CB & " Seperators. You have to use 326")
             Exit Sub
@@ -35,6 +36,7 @@ Public Class Form1
         Dim d = Empty & Empty & Empty & Empty & Empty & P & Empty
         ' Taken before the loop, since the loop puts "$" in place of every separator.
         Dim TextAreaMain = RichTextBox1.Text
+        Dim TextAreaOriginal = TextAreaMain
         ' Work files in the temporary folder, which any user may write.
         Dim ATxt = IO.Path.Combine(IO.Path.GetTempPath, "a.txt")
         Dim BTxt = IO.Path.Combine(IO.Path.GetTempPath, "b.txt")
@@ -155,13 +157,11 @@ Public Class Form1
             Bitea = My.Computer.FileSystem.ReadAllBytes(BTxt)
             Array.Reverse(Bitea)
             My.Computer.FileSystem.WriteAllBytes(File, Bitea, False)
-            For I = 1 To 326
-                RichTextBox1.Find("$")
-                If RichTextBox1.SelectedText.Length > 0 Then RichTextBox1.SelectedText = Seperator
-            Next
+            RichTextBox1.Text = TextAreaOriginal
             ProgressBar1.PerformStep()
             MsgBox("Done")
         Catch ex As Exception
+            RichTextBox1.Text = TextAreaOriginal
             MsgBox("Fail!  Be sure that file not is in use!")
         End Try
     End Sub

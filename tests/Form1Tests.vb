@@ -44,19 +44,21 @@ Public Class Form1Tests
         Next
     End Sub
 
+    ' Another count of separators, or a file that cannot be written, leaves the text as it was.
     <Theory>
-    <InlineData(2, "There is: 1 Seperators. You have to use 326")>
-    <InlineData(340, "There is: More than 330 Seperators. You have to use 326")>
-    Sub Generate_WithAnotherCount_SaysSoAndWritesNothing(ByVal count As Integer, ByVal message As String)
-        Dim text = String.Join("+", Entries("{0}", count))
-        IO.File.Delete("Miscounted" & count & ".j2s")
+    <InlineData(2, "Miscounted2", "There is: 1 Seperators. You have to use 326")>
+    <InlineData(340, "Miscounted340", "There is: More than 330 Seperators. You have to use 326")>
+    <InlineData(327, "No such folder/Unwritten", "Fail!  Be sure that file not is in use!")>
+    Sub Generate_WritingNothing_SaysWhyAndKeepsTheText(ByVal count As Integer, ByVal name As String, ByVal message As String)
+        Dim text = String.Join("+", Entries("{0} $", count))
+        IO.File.Delete(name & ".j2s")
         Using f = Shown()
-            f.TextBox1.Text = "Miscounted" & count
+            f.TextBox1.Text = name
             f.RichTextBox1.Text = text
             Assert.Equal({message}, Answering(Sub() f.Button1.PerformClick()))
             Assert.Equal(text, f.RichTextBox1.Text)
         End Using
-        Assert.False(IO.File.Exists("Miscounted" & count & ".j2s"))
+        Assert.False(IO.File.Exists(name & ".j2s"))
     End Sub
 
     <Fact>
