@@ -116,9 +116,9 @@ Public Class Form1
         HexSep = Char.ConvertFromUtf32(a & HexSep)
 
         Try
-            ' ASCII writes one byte per character, so the character offsets in the table line up
+            ' Code page 1252 writes one byte per character, so the character offsets in the table line up
             ' with byte positions in the file.
-            My.Computer.FileSystem.WriteAllText(File, TextAreaMainSep, False, System.Text.Encoding.ASCII)
+            My.Computer.FileSystem.WriteAllText(File, TextAreaMainSep, False, System.Text.Encoding.GetEncoding(1252))
             Dim Dword = My.Computer.FileSystem.ReadAllBytes(ATxt)
             My.Computer.FileSystem.WriteAllBytes(File, Dword, True)
             Dim BiteArrayMain = My.Resources._Byte

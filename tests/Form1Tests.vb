@@ -22,10 +22,12 @@ Public Class Form1Tests
     End Sub
 
     ' A short text makes the length before _Byte three hex digits, a long one the length of the
-    ' header and text four: the header's bytes 4 and 5 must hold for both.
+    ' header and text four: the header's bytes 4 and 5 must hold for both. Accented letters and
+    ' the user's own dollar signs must come through unchanged.
     <Theory>
     <InlineData("{0}")>
     <InlineData("Entry {0} here")>
+    <InlineData("Entrée {0} à 5 $")>
     Sub Generate_WritesTheFileNamedInTheBox(ByVal entry As String)
         Dim expected = Entries(entry), text = String.Join("+", expected), name = "Generated" & text.Length
         Using f = Shown()
@@ -40,7 +42,7 @@ Public Class Form1Tests
         Assert.Equal({72, 1, 0, 0, (table + 328 * 4) And &HFF, (9 + text.Length) >> 8, 0, 0, 0}, b.Take(9).Select(Function(x) CInt(x)))
         For i = 0 To 327
             Dim at = 8 + BitConverter.ToInt32(b, table + 4 * i)
-            Assert.Equal(If(i = 0, "", expected(i - 1)), System.Text.Encoding.ASCII.GetString(b, at, Array.IndexOf(b, CByte(0), at) - at))
+            Assert.Equal(If(i = 0, "", expected(i - 1)), System.Text.Encoding.GetEncoding(1252).GetString(b, at, Array.IndexOf(b, CByte(0), at) - at))
         Next
     End Sub
 
