@@ -229,17 +229,18 @@ Public Class Form1
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        SFD.ShowDialog()
+        If Not SFD.ShowDialog() = DialogResult.OK Then Exit Sub
         If Not SFD.FileName = "" Then
             Try
                 My.Computer.FileSystem.WriteAllText(SFD.FileName, RichTextBox1.Text, False)
             Catch ex As Exception
+                MsgBox("Fail!  Be sure that file not is in use!")
             End Try
         End If
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
-        OFD.ShowDialog()
+        If Not OFD.ShowDialog() = DialogResult.OK Then Exit Sub
         If Not RichTextBox1.Text = "" Then
             Dim Message = MsgBox("Do you want to clear the current textbox?", MsgBoxStyle.YesNo, "Descard")
             If Message = MsgBoxResult.Yes Then

@@ -93,6 +93,11 @@ Public Class Form1Tests
             f.RichTextBox1.Text = "one+two"
             f.SFD.FileName = path
             Answering(Sub() f.Button4.PerformClick(), "Save")
+            ' A later Save that is cancelled leaves the file as it is; one that fails says so.
+            f.RichTextBox1.Text = "three"
+            Answering(Sub() f.Button4.PerformClick(), "Cancel")
+            f.SFD.FileName = IO.Path.Combine(path & ".missing", "x.LTF")
+            Assert.Equal({"Fail!  Be sure that file not is in use!"}, Answering(Sub() f.Button4.PerformClick(), "Save"))
         End Using
         Assert.Equal("one+two", IO.File.ReadAllText(path))
     End Sub
