@@ -177,7 +177,8 @@ Public Class Form1
 
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
         If ready = 1 Then
-
+            ' A Find that fails keeps the selection, which would be taken for a match.
+            RichTextBox1.Select(0, 0)
             ' The new separator must not already occur in the text, or old and new separators
             ' could no longer be told apart.
             If ComboBox1.SelectedItem.ToString <> Seperator Then RichTextBox1.Find(ComboBox1.SelectedItem)
