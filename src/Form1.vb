@@ -3,26 +3,26 @@ Public Class Form1
     Dim ready
     Dim File = "English.j2s"
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim RTB1ComboBoxes = 0
-        Dim RTB1CB = 0
+        Dim WrongCount = 0
+        Dim SeperatorCount = 0
         Dim TextAreaOriginal = RichTextBox1.Text
         ' Counting stops at 330, so reaching it means there may be more, hence the "More than"
         ' wording.
         For I = 1 To 330
             RichTextBox1.Find(Seperator)
             If RichTextBox1.SelectedText.Length > 0 Then
-                RTB1CB += 1
+                SeperatorCount += 1
                 ' Swapping each hit for "$" moves the next Find forward; the copy taken above puts
                 ' the separators back.
                 RichTextBox1.SelectedText = "$"
             End If
         Next
-        If Not RTB1CB = 326 Then RTB1ComboBoxes = 1
-        Dim MoR = ""
-        If RTB1CB = 330 Then MoR = "More than "
+        If Not SeperatorCount = 326 Then WrongCount = 1
+        Dim MoreThan = ""
+        If SeperatorCount = 330 Then MoreThan = "More than "
         RichTextBox1.Text = TextAreaOriginal
-        If RTB1ComboBoxes = 1 Then
-            MsgBox("There is: " & MoR & RTB1CB & " Seperators. You have to use 326")
+        If WrongCount = 1 Then
+            MsgBox("There is: " & MoreThan & SeperatorCount & " Seperators. You have to use 326")
             Exit Sub
         End If
         Create()
