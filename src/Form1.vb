@@ -28,12 +28,12 @@ Public Class Form1
         Create()
     End Sub
     Private Sub Create()
-        Dim Backup
+        Dim ATxtBytes
         Dim Empty = Char.ConvertFromUtf32(0)
         Dim P = Char.ConvertFromUtf32(1)
         Dim G = Char.ConvertFromUtf32(72)
-        Dim a = "&H"
-        Dim d = Empty & Empty & Empty & Empty & Empty & P & Empty
+        Dim HexPrefix = "&H"
+        Dim TableStart = Empty & Empty & Empty & Empty & Empty & P & Empty
         ' Taken before the loop, since the loop puts "$" in place of every separator.
         Dim TextAreaMain = RichTextBox1.Text
         Dim TextAreaOriginal = TextAreaMain
@@ -43,16 +43,16 @@ Public Class Form1
         Dim HeaderCharHex
         Dim FileStartCharHex
         Dim SeperatorsHex
-        Dim LToWrite
+        Dim Header
         Dim HexSep
         Dim TextAreaMainSep
         Dim Temp
         Dim Temp2
         Dim Temp3
-        Dim Temp4
+        Dim HighByte
         ' 326 steps in the loop plus one when the file is done.
         ProgressBar1.Maximum = 327
-        My.Computer.FileSystem.WriteAllText(ATxt, d, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(ATxt, TableStart, False, System.Text.Encoding.ASCII)
         For I = 1 To 326
             ' Each found separator is turned into "$" below so the next Find reaches the following
             ' one; the text is put back after the file is written.
@@ -62,101 +62,101 @@ Public Class Form1
             ' one or two digits get a zero high byte.
             HexSep = Hex(RichTextBox1.SelectionStart + 2)
             If HexSep.length = 3 Then
-                Temp4 = Char.ConvertFromUtf32(a & HexSep.remove(1, 2))
+                HighByte = Char.ConvertFromUtf32(HexPrefix & HexSep.remove(1, 2))
                 HexSep = HexSep.remove(0, 1)
             ElseIf HexSep.length = 4 Then
-                Temp4 = Char.ConvertFromUtf32(a & HexSep.remove(2, 2))
+                HighByte = Char.ConvertFromUtf32(HexPrefix & HexSep.remove(2, 2))
                 HexSep = HexSep.remove(0, 2)
             Else
-                Temp4 = Empty
+                HighByte = Empty
             End If
-            SeperatorsHex = Char.ConvertFromUtf32(a & HexSep)
+            SeperatorsHex = Char.ConvertFromUtf32(HexPrefix & HexSep)
             ' Each write-then-trim pair adds one byte: the character goes out as two UTF-16 bytes
             ' and the trim drops its zero high byte. Per entry the table gets 0, 0, the low byte,
             ' then the high byte of the offset.
             My.Computer.FileSystem.WriteAllText(ATxt, Empty, True, System.Text.Encoding.Unicode)
-            Backup = My.Computer.FileSystem.ReadAllBytes(ATxt)
-            Array.Resize(Backup, Backup.length - 1)
-            My.Computer.FileSystem.WriteAllBytes(ATxt, Backup, False)
+            ATxtBytes = My.Computer.FileSystem.ReadAllBytes(ATxt)
+            Array.Resize(ATxtBytes, ATxtBytes.length - 1)
+            My.Computer.FileSystem.WriteAllBytes(ATxt, ATxtBytes, False)
             My.Computer.FileSystem.WriteAllText(ATxt, Empty, True, System.Text.Encoding.Unicode)
-            Backup = My.Computer.FileSystem.ReadAllBytes(ATxt)
-            Array.Resize(Backup, Backup.length - 1)
-            My.Computer.FileSystem.WriteAllBytes(ATxt, Backup, False)
+            ATxtBytes = My.Computer.FileSystem.ReadAllBytes(ATxt)
+            Array.Resize(ATxtBytes, ATxtBytes.length - 1)
+            My.Computer.FileSystem.WriteAllBytes(ATxt, ATxtBytes, False)
             My.Computer.FileSystem.WriteAllText(ATxt, SeperatorsHex, True, System.Text.Encoding.Unicode)
-            Backup = My.Computer.FileSystem.ReadAllBytes(ATxt)
-            Array.Resize(Backup, Backup.length - 1)
-            My.Computer.FileSystem.WriteAllBytes(ATxt, Backup, False)
-            My.Computer.FileSystem.WriteAllText(ATxt, Temp4, True, System.Text.Encoding.Unicode)
-            Backup = My.Computer.FileSystem.ReadAllBytes(ATxt)
-            Array.Resize(Backup, Backup.length - 1)
-            My.Computer.FileSystem.WriteAllBytes(ATxt, Backup, False)
+            ATxtBytes = My.Computer.FileSystem.ReadAllBytes(ATxt)
+            Array.Resize(ATxtBytes, ATxtBytes.length - 1)
+            My.Computer.FileSystem.WriteAllBytes(ATxt, ATxtBytes, False)
+            My.Computer.FileSystem.WriteAllText(ATxt, HighByte, True, System.Text.Encoding.Unicode)
+            ATxtBytes = My.Computer.FileSystem.ReadAllBytes(ATxt)
+            Array.Resize(ATxtBytes, ATxtBytes.length - 1)
+            My.Computer.FileSystem.WriteAllBytes(ATxt, ATxtBytes, False)
             RichTextBox1.SelectedText = "$"
             ProgressBar1.PerformStep()
         Next
         My.Computer.FileSystem.WriteAllText(ATxt, Empty, True, System.Text.Encoding.Unicode)
-        Backup = My.Computer.FileSystem.ReadAllBytes(ATxt)
-        Array.Resize(Backup, Backup.length - 1)
-        My.Computer.FileSystem.WriteAllBytes(ATxt, Backup, False)
+        ATxtBytes = My.Computer.FileSystem.ReadAllBytes(ATxt)
+        Array.Resize(ATxtBytes, ATxtBytes.length - 1)
+        My.Computer.FileSystem.WriteAllBytes(ATxt, ATxtBytes, False)
         My.Computer.FileSystem.WriteAllText(ATxt, Empty, True, System.Text.Encoding.Unicode)
-        Backup = My.Computer.FileSystem.ReadAllBytes(ATxt)
-        Array.Resize(Backup, Backup.length - 1)
-        My.Computer.FileSystem.WriteAllBytes(ATxt, Backup, False)
+        ATxtBytes = My.Computer.FileSystem.ReadAllBytes(ATxt)
+        Array.Resize(ATxtBytes, ATxtBytes.length - 1)
+        My.Computer.FileSystem.WriteAllBytes(ATxt, ATxtBytes, False)
 
         HeaderCharHex = P
         FileStartCharHex = P
 
-        LToWrite = G & P & Empty & Empty & FileStartCharHex & HeaderCharHex & Empty & Empty & Empty
+        Header = G & P & Empty & Empty & FileStartCharHex & HeaderCharHex & Empty & Empty & Empty
         ' Every separator becomes a zero byte that ends its entry in the file.
         TextAreaMain = TextAreaMain.replace(Seperator, Char.ConvertFromUtf32(0))
-        TextAreaMainSep = LToWrite & TextAreaMain
+        TextAreaMainSep = Header & TextAreaMain
 
         HexSep = Hex(TextAreaMainSep.length)
         ' The digits before the last two, such as "1" of "1A3" or "12" of "12A3", are the high byte.
         HexSep = HexSep.remove(HexSep.length - 2)
-        HexSep = Char.ConvertFromUtf32(a & HexSep)
+        HexSep = Char.ConvertFromUtf32(HexPrefix & HexSep)
 
         Try
             ' Code page 1252 writes one byte per character, so the character offsets in the table line up
             ' with byte positions in the file.
             My.Computer.FileSystem.WriteAllText(File, TextAreaMainSep, False, System.Text.Encoding.GetEncoding(1252))
-            Dim Dword = My.Computer.FileSystem.ReadAllBytes(ATxt)
-            My.Computer.FileSystem.WriteAllBytes(File, Dword, True)
+            Dim OffsetTable = My.Computer.FileSystem.ReadAllBytes(ATxt)
+            My.Computer.FileSystem.WriteAllBytes(File, OffsetTable, True)
             Dim BiteArrayMain = My.Resources._Byte
-            Dim TempDir = My.Computer.FileSystem.CurrentDirectory & "\_Byte"
-            My.Computer.FileSystem.WriteAllBytes(TempDir, BiteArrayMain, False)
-            Dim Bite = My.Computer.FileSystem.ReadAllBytes(TempDir)
+            Dim ByteFile = My.Computer.FileSystem.CurrentDirectory & "\_Byte"
+            My.Computer.FileSystem.WriteAllBytes(ByteFile, BiteArrayMain, False)
+            Dim Bite = My.Computer.FileSystem.ReadAllBytes(ByteFile)
             My.Computer.FileSystem.WriteAllBytes(File, Bite, True)
-            My.Computer.FileSystem.DeleteFile(TempDir)
+            My.Computer.FileSystem.DeleteFile(ByteFile)
             Dim TempArray As Object = My.Computer.FileSystem.ReadAllBytes(File)
             ' The last two hex digits of the length, such as "A3" of "1A3" or "12A3", are the low
             ' byte.
             Array.Resize(TempArray, TempArray.Length - 3477)
             TempArray = Hex(TempArray.Length)
             TempArray = TempArray.Remove(0, TempArray.Length - 2)
-            TempArray = Char.ConvertFromUtf32(a & TempArray)
+            TempArray = Char.ConvertFromUtf32(HexPrefix & TempArray)
             ' replace the 3 orange bites with new ones
             Temp = HexSep
             Temp2 = TempArray
             Temp3 = Empty & Empty & P & G
             ' Reversing, dropping 6 bytes and reversing back cuts off the first six bytes of the
             ' file. After the appends below, those six bytes become 72, 1, 0, 0, the Temp2 byte,
-            ' then the HexSep byte, so the two 1-bytes from LToWrite only hold their places.
-            Dim Bitea = My.Computer.FileSystem.ReadAllBytes(File)
-            Array.Reverse(Bitea)
-            Array.Resize(Bitea, Bitea.Length - 6)
-            My.Computer.FileSystem.WriteAllBytes(BTxt, Bitea, False)
+            ' then the HexSep byte, so the two 1-bytes from Header only hold their places.
+            Dim FileBytes = My.Computer.FileSystem.ReadAllBytes(File)
+            Array.Reverse(FileBytes)
+            Array.Resize(FileBytes, FileBytes.Length - 6)
+            My.Computer.FileSystem.WriteAllBytes(BTxt, FileBytes, False)
             My.Computer.FileSystem.WriteAllText(BTxt, Temp, True, System.Text.Encoding.Unicode)
-            Dim TmpTmp = My.Computer.FileSystem.ReadAllBytes(BTxt)
-            Array.Resize(TmpTmp, TmpTmp.Length - 1)
-            My.Computer.FileSystem.WriteAllBytes(BTxt, TmpTmp, False)
+            Dim BTxtBytes = My.Computer.FileSystem.ReadAllBytes(BTxt)
+            Array.Resize(BTxtBytes, BTxtBytes.Length - 1)
+            My.Computer.FileSystem.WriteAllBytes(BTxt, BTxtBytes, False)
             My.Computer.FileSystem.WriteAllText(BTxt, Temp2, True, System.Text.Encoding.Unicode)
-            TmpTmp = My.Computer.FileSystem.ReadAllBytes(BTxt)
-            Array.Resize(TmpTmp, TmpTmp.Length - 1)
-            My.Computer.FileSystem.WriteAllBytes(BTxt, TmpTmp, False)
+            BTxtBytes = My.Computer.FileSystem.ReadAllBytes(BTxt)
+            Array.Resize(BTxtBytes, BTxtBytes.Length - 1)
+            My.Computer.FileSystem.WriteAllBytes(BTxt, BTxtBytes, False)
             My.Computer.FileSystem.WriteAllText(BTxt, Temp3, True)
-            Bitea = My.Computer.FileSystem.ReadAllBytes(BTxt)
-            Array.Reverse(Bitea)
-            My.Computer.FileSystem.WriteAllBytes(File, Bitea, False)
+            FileBytes = My.Computer.FileSystem.ReadAllBytes(BTxt)
+            Array.Reverse(FileBytes)
+            My.Computer.FileSystem.WriteAllBytes(File, FileBytes, False)
             RichTextBox1.Text = TextAreaOriginal
             ProgressBar1.PerformStep()
             MsgBox("Done")
@@ -190,19 +190,19 @@ Public Class Form1
             Else
                 If ComboBox1.SelectedItem.ToString <> Seperator Then
 
-                    Dim a = 326, temp = ComboBox1.SelectedItem
+                    Dim a = 326, NewSeperator = ComboBox1.SelectedItem
                     For I = 1 To a
 
                         RichTextBox1.Find(Seperator)
                         If RichTextBox1.SelectionLength = 1 Then
-                            RichTextBox1.SelectedText = temp
+                            RichTextBox1.SelectedText = NewSeperator
                             a += 1
                         End If
                         ' The reference text uses the same separator and is converted along with
                         ' the editor.
                         RichTextBox2.Find(Seperator)
                         If RichTextBox2.SelectionLength = 1 Then
-                            RichTextBox2.SelectedText = temp
+                            RichTextBox2.SelectedText = NewSeperator
                         End If
                     Next
                     Seperator = ComboBox1.SelectedItem
