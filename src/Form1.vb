@@ -107,7 +107,7 @@ Public Class Form1
 
         Header = G & P & Empty & Empty & FileStartCharHex & HeaderCharHex & Empty & Empty & Empty
         ' Every separator becomes a zero byte that ends its entry in the file.
-        TextAreaMain = TextAreaMain.replace(Seperator, Char.ConvertFromUtf32(0))
+        TextAreaMain = TextAreaMain.replace(Seperator, Empty)
         TextAreaMainSep = Header & TextAreaMain
 
         HexSep = Hex(TextAreaMainSep.length)
